@@ -1,5 +1,3 @@
-Imports System.IO
-
 'One test a job, each through the form's own buttons and fields.
 Public Class JobTests
     Inherits FormTest

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 'Drives the form as a user would: shown, its MessageBoxes read and answered, the stand-in database read.
 Module Ui
     Public Const Db As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=none"
