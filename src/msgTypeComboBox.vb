@@ -38,7 +38,7 @@ Public Class msgTypeComboBox
     Public dumpVer As String
     Public stampNotes As String = ""
     Public APIbearerToken As String = ""
-    Public globalConnectionString As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=none;convert zero datetime=True"
+    Public globalConnectionString As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=Required;convert zero datetime=True"
     Dim directoryPath As String = My.Application.Info.DirectoryPath
     Dim wClient As New System.Net.WebClient
     Dim tool As String = directoryPath + "\CAT-F.exe"
@@ -114,9 +114,9 @@ Public Class msgTypeComboBox
 
     'Change db location
     Function dbLocate()
-        Dim serverLocation As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=none;convert zero datetime=True"
+        Dim serverLocation As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=Required;convert zero datetime=True"
         If testNetworkCheckbox.Checked Then
-            serverLocation = "server=test-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3306;SslMode=none;convert zero datetime=True"
+            serverLocation = "server=test-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3306;SslMode=Required;convert zero datetime=True"
         End If
         globalConnectionString = serverLocation
     End Function
@@ -126,7 +126,7 @@ Public Class msgTypeComboBox
         Dim serverResponse As String = ""
         Try
             Dim client As New WebClient()
-            Dim bearerTokenString As String = client.DownloadString("http://main-server.example/bearer_token.txt")
+            Dim bearerTokenString As String = client.DownloadString("https://main-server.example/bearer_token.txt")
             Dim loginToken = JObject.Parse(bearerTokenString)
             Dim tokenString As String = CStr(loginToken.SelectToken("access_token"))
             Dim calString As String = "https://api-gateway.example/PROD/sbil/eapi/v5/asset-entitlements?servicetags=" & serviceTag
@@ -153,14 +153,14 @@ Public Class msgTypeComboBox
 
             File.Delete(tool)
 
-            wClient.DownloadFileAsync(New Uri("http://updates-server.example/files/CAT-F/CAT-F.exe"), directoryPath + "\CAT-F.exe")
+            wClient.DownloadFile(New Uri("https://updates-server.example/files/CAT-F/CAT-F.exe"), directoryPath + "\CAT-F.exe")
 
             'Set the restart trigger
             updateTimer.Start()
 
         Else 'No cat tool so DL and launch
             File.Delete(tool) 'remove any failed
-            wClient.DownloadFileAsync(New Uri("http://updates-server.example/files/CAT-F/CAT-F.exe"), directoryPath + "\CAT-F.exe")
+            wClient.DownloadFile(New Uri("https://updates-server.example/files/CAT-F/CAT-F.exe"), directoryPath + "\CAT-F.exe")
             updateTimer.Start()
         End If
     End Sub
@@ -176,37 +176,38 @@ Public Class msgTypeComboBox
         Dim accountString As String = findAN
         Try
             dbLocate()
-            Dim connection As New MySqlConnection(globalConnectionString)
-            Dim rmPull As String = ""
-            Dim srPull As String = ""
-            Dim assignerPull As String = ""
-            Dim dateStamp As String = ""
-            Dim msg As String = "Do you wish to continue? Choosing NO will open Notepad with the populated list." & vbCrLf & vbCrLf
-            Dim title As String = "Frequent Flier detected - " + accountString
-            connection.Open()
-            Dim query As String = "SELECT name,serviceRequest,assigner,timeStamp from serviceRequestDataHistorical WHERE (STR_TO_DATE(date,'%m-%d-%Y') >= CURDATE() - INTERVAL 30 DAY) AND accountName=@accountName"
-            Dim sqlComm As New MySqlCommand(query, connection)
-            sqlComm.Parameters.AddWithValue("@accountName", accountString)
-            Dim sqlDataReader As MySqlDataReader = sqlComm.ExecuteReader()
-            While sqlDataReader.Read
-                rmPull = sqlDataReader.GetString("name")
-                srPull = sqlDataReader.GetString("serviceRequest")
-                assignerPull = sqlDataReader.GetString("assigner")
-                dateStamp = sqlDataReader.GetDateTime("timeStamp")
-                msg = msg & dateStamp & " - " & rmPull & " - " & srPull & " - " & assignerPull & vbCrLf
-            End While
-            If msg.Length > 90 Then
-                Dim result As DialogResult = MessageBox.Show(msg, title, MessageBoxButtons.YesNo)
-                If result = DialogResult.No Then
-                    Dim dataOut As New StreamWriter("tempData.txt")
-                    msg = "Results for " + accountString + vbCrLf + vbCrLf + msg
-                    dataOut.Write(msg)
-                    dataOut.Close()
-                    clearFieldsButton.PerformClick()
-                    Process.Start("tempData.txt")
+            Using connection As New MySqlConnection(globalConnectionString)
+                Dim rmPull As String = ""
+                Dim srPull As String = ""
+                Dim assignerPull As String = ""
+                Dim dateStamp As String = ""
+                Dim msg As String = "Do you wish to continue? Choosing NO will open Notepad with the populated list." & vbCrLf & vbCrLf
+                Dim title As String = "Frequent Flier detected - " + accountString
+                connection.Open()
+                Dim query As String = "SELECT name,serviceRequest,assigner,timeStamp from serviceRequestDataHistorical WHERE (STR_TO_DATE(date,'%m-%d-%Y') >= CURDATE() - INTERVAL 30 DAY) AND accountName=@accountName"
+                Dim sqlComm As New MySqlCommand(query, connection)
+                sqlComm.Parameters.AddWithValue("@accountName", accountString)
+                Dim sqlDataReader As MySqlDataReader = sqlComm.ExecuteReader()
+                While sqlDataReader.Read
+                    rmPull = sqlDataReader.GetString("name")
+                    srPull = sqlDataReader.GetString("serviceRequest")
+                    assignerPull = sqlDataReader.GetString("assigner")
+                    dateStamp = sqlDataReader.GetDateTime("timeStamp")
+                    msg = msg & dateStamp & " - " & rmPull & " - " & srPull & " - " & assignerPull & vbCrLf
+                End While
+                If msg.Length > 90 Then
+                    Dim result As DialogResult = MessageBox.Show(msg, title, MessageBoxButtons.YesNo)
+                    If result = DialogResult.No Then
+                        Dim dataOut As New StreamWriter("tempData.txt")
+                        msg = "Results for " + accountString + vbCrLf + vbCrLf + msg
+                        dataOut.Write(msg)
+                        dataOut.Close()
+                        clearFieldsButton.PerformClick()
+                        Process.Start("tempData.txt")
+                    End If
                 End If
-            End If
-            sqlDataReader.Close()
+                sqlDataReader.Close()
+            End Using
         Catch ex As MySqlException
             MsgBox(ex.Message)
         End Try
@@ -248,6 +249,7 @@ Public Class msgTypeComboBox
                     phonePull = sqlDataReader.GetString("phoneNumber")
                 End While
                 sqlDataReader.Close()
+                connection.Close()
             Catch ex As MySqlException
                 oldTimeStamp = Date.MinValue 'Force a default date stamp for old time if error is encountered
                 If suppressErrorsCheckBox.Checked = False Then
@@ -410,6 +412,7 @@ Public Class msgTypeComboBox
                 nameArray.Add(outageName)
             End While
             ownedSetdataReader.Close()
+            connection.Close()
         Catch ex As Exception
             If suppressErrorsCheckBox.Checked = False Then
                 MessageBox.Show(ex.Message, "Could not read Daily Outage Calendar")
@@ -439,6 +442,7 @@ Public Class msgTypeComboBox
                 dedicatedAccountsArray.Add(holderStringAccount)
             End While
             sqlDataReader.Close()
+            myConnect.Close()
         Catch ex As MySqlException
             If suppressErrorsCheckBox.Checked = False Then
                 MessageBox.Show(ex.Message, "Reading dedicatedAccounts")
@@ -458,6 +462,7 @@ Public Class msgTypeComboBox
                 nameSubstitutionArray.Add(holderStringForInName)
             End While
             sqlDataReader.Close()
+            myConnect.Close()
         Catch ex As MySqlException
             If suppressErrorsCheckBox.Checked = False Then
                 MessageBox.Show(ex.Message, "Problem reading nameSwap")
@@ -468,6 +473,7 @@ Public Class msgTypeComboBox
         'Outage Calendar program
         outageListbox.Items.Clear()
         outageArray.Clear()
+        If ignoreOutageCalendar.Checked Then Exit Sub
         'Define fed outage variables.
         CAT_FserverInfo = New WebClient()
         AdusrCAT_F = domainName.Text
@@ -585,9 +591,7 @@ Public Class msgTypeComboBox
         nameSubstitutionArray.Clear()
         nameArray.Clear()
 
-        If ignoreOutageCalendar.Checked = False Then
-            readFromFedCalendar()
-        End If
+        readFromFedCalendar()
         readDailyOutage()
 
         Dim tempListbox As String = ""
@@ -615,6 +619,7 @@ Public Class msgTypeComboBox
                         holdOutName = nameHolder
                     End While
                     sqlDataReader.Close()
+                    myConnect.Close()
                 Catch ex As MySqlException
                     If suppressErrorsCheckBox.Checked = False Then
                         MessageBox.Show(ex.Message, "Problem reading nameSwap")
@@ -683,6 +688,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
             command = New MySqlCommand("SELECT COUNT(id) FROM resolutionManagers", SQLConnection)
             Dim countALL As Integer
             countALL = command.ExecuteScalar
+            SQLConnection.Close()
         Catch ex As MySqlException
             If suppressErrorsCheckBox.Checked = False Then
                 MessageBox.Show(ex.Message, "Problem reading resolutionManagers")
@@ -759,17 +765,16 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
             dumpVer = "L"
         End If
 
-        Dim srTextString As String = serviceRequestTextbox.Text.ToUpper
-        If srTextString.Contains("HAC") Then
-            dumpVer = "H"
-        End If
-
         If copiedText.Contains("DeltaDumpVer") Or copiedText.Contains("SalesForceDump") Or copiedText.Contains("NoDumpVer") Or copiedText.Contains("LightningDump") Then 'DeltaDump or NoDumpVerr Found
             Dim indexStart As Integer = 0
             Dim indexLength As Integer = 0
 
             'stripout SR#
             serviceRequestTextbox.Text = stripOutText(copiedText, "SR=")
+            Dim srTextString As String = serviceRequestTextbox.Text.ToUpper
+            If srTextString.Contains("HAC") Then
+                dumpVer = "H"
+            End If
 
             'stripout BUID
             'check for delta or lighting 
@@ -803,7 +808,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
             Dim crmdedNameLOBString As String = ""
 
             For Each chkString As String In dedicatedAccountsArray
-                Dim chkStringMatches = System.Text.RegularExpressions.Regex.Matches(accountNameTextBox.Text, "\b" + chkString + "\b")
+                Dim chkStringMatches = System.Text.RegularExpressions.Regex.Matches(accountNameTextBox.Text, "\b" + Regex.Escape(chkString) + "\b")
                 If chkStringMatches.Count > 0 Then
                     dbLocate()
                     Try                 'Populate the DedicatedAccount Array
@@ -818,6 +823,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
                             crmdedNameLOBString = sqlDataReader.GetString("lob")
                         End While
                         sqlDataReader.Close()
+                        myConnect.Close()
                     Catch ex As MySqlException
                         If suppressErrorsCheckBox.Checked = False Then
                             MessageBox.Show(ex.Message, "Problem reading dedicatedAccounts")
@@ -887,7 +893,9 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
     End Sub
 
     Private Sub emailButton_Click(sender As Object, e As EventArgs) Handles emailButton.Click
+        Dim rmChosen As Boolean = rmNameTextbox.Text <> "NO_CEM"
         rmEngagementMail()
+        If Not rmChosen Then Exit Sub
         buildEmail()
         changeStatus()
     End Sub
@@ -921,14 +929,14 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
         Dim rbcAccount As String = "0000000000"
         Dim copiedtext As String = RBCTextBox.Text
         copiedtext = copiedtext.Trim
-        Dim indexStart = copiedtext.IndexOf("rbc::") + 5
-        Dim indexEnd = copiedtext.IndexOf("::rbc")
-        Dim stringBuilder = copiedtext.Substring(indexStart, indexEnd - indexStart)
-        stringBuilder = Trim(stringBuilder) 'strip out blank spaces
-
-        'reading string and looking for | and then making the split from there.
-        copiedtext = stringBuilder 'might not be needed
         Try
+            Dim indexStart = copiedtext.IndexOf("rbc::") + 5
+            Dim indexEnd = copiedtext.IndexOf("::rbc")
+            Dim stringBuilder = copiedtext.Substring(indexStart, indexEnd - indexStart)
+            stringBuilder = Trim(stringBuilder) 'strip out blank spaces
+
+            'reading string and looking for | and then making the split from there.
+            copiedtext = stringBuilder 'might not be needed
             Dim separateStrings As String()
             separateStrings = copiedtext.Split("|")
             rbcName = separateStrings(0)

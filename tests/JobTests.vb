@@ -14,6 +14,11 @@ Public Class JobTests
         Assert.Empty(Click(f.refreshScoreCardButton))
         Assert.Equal({"MARY_MAJOR", "ROBERT_JONES", "TEST_DONOTUSE"}, Outage(f))
         Assert.Equal({"JANE_DOE", "JOHN_SMITH"}, Scored(f))
+        MySqlConnection.ClearAllPools()
+        Dim before = Connections()
+        Click(f.refreshScoreCardButton)
+        Click(f.refreshScoreCardButton)
+        Assert.InRange(Connections() - before, 0, 1)
     End Sub
 
     <Fact>
@@ -23,6 +28,11 @@ Public Class JobTests
         Assert.Equal({"TEST-1001", "ABC1234", "2", "Array down", "GLOBEX", "11", "1234567", "VXRAIL E560", "NO_TAM", "D"},
                      {f.serviceRequestTextbox.Text, f.serviceTagTextBox.Text, f.severityTextBox.Text, f.srTitleTextBox.Text, f.accountNameTextBox.Text,
                       f.buidTextbox.Text, f.customerNumberTextbox.Text, f.machineDescTextBox.Text, f.tamNameTextbox.Text, f.dumpVer})
+        MySqlConnection.ClearAllPools()
+        Dim before = Connections()
+        Click(f.importDataButton)
+        Click(f.importDataButton)
+        Assert.InRange(Connections() - before, 0, 1)
     End Sub
 
     <Fact>
@@ -47,9 +57,9 @@ Public Class JobTests
     Sub NoCaseTemplateImports()
         f.noServiceRequestDumpButton.PerformClick()
         Assert.Empty(Click(f.importDataButton))
-        Assert.Equal({"HAC SRT_DIRECT", "NOTAG", "No SR Title", "Account Undefined", "00", "0000000", "PRODUCT UNDEFINED"},
+        Assert.Equal({"HAC SRT_DIRECT", "NOTAG", "No SR Title", "Account Undefined", "00", "0000000", "PRODUCT UNDEFINED", "H"},
                      {f.serviceRequestTextbox.Text, f.serviceTagTextBox.Text, f.srTitleTextBox.Text, f.accountNameTextBox.Text,
-                      f.buidTextbox.Text, f.customerNumberTextbox.Text, f.machineDescTextBox.Text})
+                      f.buidTextbox.Text, f.customerNumberTextbox.Text, f.machineDescTextBox.Text, f.dumpVer})
     End Sub
 
     <Fact>

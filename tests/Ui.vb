@@ -1,6 +1,6 @@
 'Drives the form as a user would: shown, its MessageBoxes read and answered, the stand-in database read.
 Module Ui
-    Public Const Db As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=none"
+    Public Const Db As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=Required"
 
     Function Shown() As CAT_F.msgTypeComboBox
         Dim f As New CAT_F.msgTypeComboBox()
@@ -45,6 +45,11 @@ Module Ui
             Next
             Return cmd.ExecuteScalar()
         End Using
+    End Function
+
+    'The database connections that DB_USER holds open now, pooled ones included.
+    Function Connections() As Long
+        Return CLng(Sql("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER='DB_USER'"))
     End Function
 
     Function Outage(f As CAT_F.msgTypeComboBox) As String()
