@@ -14,11 +14,7 @@ Public Class JobTests
         Assert.Empty(Click(f.refreshScoreCardButton))
         Assert.Equal({"MARY_MAJOR", "ROBERT_JONES", "TEST_DONOTUSE"}, Outage(f))
         Assert.Equal({"JANE_DOE", "JOHN_SMITH"}, Scored(f))
-        MySqlConnection.ClearAllPools()
-        Dim before = Connections()
-        Click(f.refreshScoreCardButton)
-        Click(f.refreshScoreCardButton)
-        Assert.InRange(Connections() - before, 0, 1)
+        Assert.InRange(ConnectionsLeftOpen(f.refreshScoreCardButton), 0, 1)
     End Sub
 
     <Fact>
@@ -28,11 +24,7 @@ Public Class JobTests
         Assert.Equal({"TEST-1001", "ABC1234", "2", "Array down", "GLOBEX", "11", "1234567", "VXRAIL E560", "NO_TAM", "D"},
                      {f.serviceRequestTextbox.Text, f.serviceTagTextBox.Text, f.severityTextBox.Text, f.srTitleTextBox.Text, f.accountNameTextBox.Text,
                       f.buidTextbox.Text, f.customerNumberTextbox.Text, f.machineDescTextBox.Text, f.tamNameTextbox.Text, f.dumpVer})
-        MySqlConnection.ClearAllPools()
-        Dim before = Connections()
-        Click(f.importDataButton)
-        Click(f.importDataButton)
-        Assert.InRange(Connections() - before, 0, 1)
+        Assert.InRange(ConnectionsLeftOpen(f.importDataButton), 0, 1)
     End Sub
 
     <Fact>

@@ -47,9 +47,14 @@ Module Ui
         End Using
     End Function
 
-    'The database connections that DB_USER holds open now, pooled ones included.
-    Function Connections() As Long
-        Return CLng(Sql("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER='DB_USER'"))
+    'How many more database connections DB_USER holds open, pooled ones included, after two clicks of b from emptied pools.
+    Function ConnectionsLeftOpen(b As Button) As Long
+        Const count As String = "SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER='DB_USER'"
+        MySqlConnection.ClearAllPools()
+        Dim before = CLng(Sql(count))
+        Click(b)
+        Click(b)
+        Return CLng(Sql(count)) - before
     End Function
 
     Function Outage(f As CAT_F.msgTypeComboBox) As String()
