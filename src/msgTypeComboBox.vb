@@ -577,7 +577,7 @@ Public Class msgTypeComboBox
         End Try
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles refreshScoreCardButton.Click
+    Private Sub refreshScoreCardButton_Click(sender As Object, e As EventArgs) Handles refreshScoreCardButton.Click
         System.Net.ServicePointManager.Expect100Continue = False
         fedListview.FullRowSelect = True
         rmNameTextbox.Text = "NO_CEM" 'reset rm label
@@ -720,7 +720,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
     Private Sub rmNameTextbox_TextChanged(sender As Object, e As EventArgs) Handles rmNameTextbox.TextChanged
 
     End Sub
-    Private Sub fedlistview_DoubleClick(sender As Object, e As EventArgs) Handles fedListview.DoubleClick
+    Private Sub fedListview_DoubleClick(sender As Object, e As EventArgs) Handles fedListview.DoubleClick
         rmNameTextbox.Text = fedListview.SelectedItems(0).SubItems(0).Text
         Clipboard.SetText(rmNameTextbox.Text)
 
@@ -730,7 +730,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
     End Sub
 
     'on double click select name and clear out the RBC field, for little convenience
-    Private Sub outageList_DoubleClicktlistview_DoubleClick(sender As Object, e As EventArgs) Handles outageListbox.DoubleClick
+    Private Sub outageListbox_DoubleClick(sender As Object, e As EventArgs) Handles outageListbox.DoubleClick
         rmNameTextbox.Text = outageListbox.SelectedItem
         Clipboard.SetText(rmNameTextbox.Text)
 
@@ -1003,7 +1003,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
 
     End Sub
 
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles noServiceRequestDumpButton.Click
+    Private Sub noServiceRequestDumpButton_Click(sender As Object, e As EventArgs) Handles noServiceRequestDumpButton.Click
         resetLevers()
         Dim copiedText As String = vbCrLf + "NoDumpVer=1.0" + vbCrLf + "SR=HAC SRT_DIRECT" + vbCrLf + "Severity=2" + vbCrLf + "SRTitle=No SR Title" + vbCrLf + "Tag=Tag Undefined" + vbCrLf + "Account=Account Undefined" + vbCrLf + "BUID=99" + vbCrLf + "Customer=Customer Undefined" + vbCrLf + "Product=Product Undefined" + vbCrLf
         Clipboard.SetText(copiedText)
@@ -1021,7 +1021,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
         Application.Exit()
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub msgTypeComboBox_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Console.WriteLine("Starting My Run for the empire")
         escalationTypeDropDown.SelectedIndex = 0
 
