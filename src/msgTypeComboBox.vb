@@ -402,16 +402,16 @@ Public Class msgTypeComboBox
             Dim query = "SELECT name FROM dailyOutage WHERE days LIKE CONCAT('%', @dayName, '%')"
             Dim connection As New MySqlConnection(globalConnectionString)
             connection.Open()
-            Dim citceslave As New MySqlCommand(query, connection)
-            citceslave.Parameters.AddWithValue("@dayName", thisDayName)
-            Dim ownedSetdataReader As MySqlDataReader = citceslave.ExecuteReader()
+            Dim sqlComm As New MySqlCommand(query, connection)
+            sqlComm.Parameters.AddWithValue("@dayName", thisDayName)
+            Dim sqlDataReader As MySqlDataReader = sqlComm.ExecuteReader()
             Dim outageName As String
-            While ownedSetdataReader.Read
-                outageName = ownedSetdataReader.GetString("name")
+            While sqlDataReader.Read
+                outageName = sqlDataReader.GetString("name")
                 outageName = outageName.ToUpper
                 nameArray.Add(outageName)
             End While
-            ownedSetdataReader.Close()
+            sqlDataReader.Close()
             connection.Close()
         Catch ex As Exception
             If suppressErrorsCheckBox.Checked = False Then
@@ -422,11 +422,11 @@ Public Class msgTypeComboBox
 
     'Read the fed outage calendar Website
     Public Sub readFromFedCalendar()
-        Dim CAT_FserverInfo As WebClient
-        Dim AdusrCAT_F As String
-        Dim AdPwdDef As String
-        Dim AdDomain As String
-        Dim ServerValidate As String
+        Dim calendarClient As WebClient
+        Dim adUser As String
+        Dim adPassword As String
+        Dim adDomain As String
+        Dim feedString As String
         System.Net.ServicePointManager.Expect100Continue = False
         dbLocate()
 
@@ -475,38 +475,38 @@ Public Class msgTypeComboBox
         outageArray.Clear()
         If ignoreOutageCalendar.Checked Then Exit Sub
         'Define fed outage variables.
-        CAT_FserverInfo = New WebClient()
-        AdusrCAT_F = domainName.Text
-        AdPwdDef = domainPassword.Text
-        AdDomain = "AMERICAS"
-        CAT_FserverInfo.Credentials = New NetworkCredential(AdusrCAT_F, AdPwdDef, AdDomain)
+        calendarClient = New WebClient()
+        adUser = domainName.Text
+        adPassword = domainPassword.Text
+        adDomain = "AMERICAS"
+        calendarClient.Credentials = New NetworkCredential(adUser, adPassword, adDomain)
         System.Net.ServicePointManager.Expect100Continue = False
 
 
         Try
 
-            Dim myString As String = "https://intranet.example/sites/outages/_layouts/15/listfeed.aspx?List=LIST_ID_PLACEHOLDER#48"
-            ServerValidate = CAT_FserverInfo.DownloadString(myString)
-            ServerValidate = ServerValidate.Replace("<![CDATA[", "")
-            ServerValidate = ServerValidate.Replace("]]>", "")
-            ServerValidate = ServerValidate.Replace("<br>", "")
-            ServerValidate = ServerValidate.Replace("i:0#.w|americas\", "")
-            ServerValidate = ServerValidate.Replace(" - Torritix Team", "")
+            Dim feedUrl As String = "https://intranet.example/sites/outages/_layouts/15/listfeed.aspx?List=LIST_ID_PLACEHOLDER#48"
+            feedString = calendarClient.DownloadString(feedUrl)
+            feedString = feedString.Replace("<![CDATA[", "")
+            feedString = feedString.Replace("]]>", "")
+            feedString = feedString.Replace("<br>", "")
+            feedString = feedString.Replace("i:0#.w|americas\", "")
+            feedString = feedString.Replace(" - Torritix Team", "")
             Dim nowTime As DateTime = DateTime.Now
             nowTime = DateTime.Parse(nowTime).ToString("MM/dd/yyyy HH:mm:ss tt")
 
 
-            ServerValidate = ServerValidate.Substring(ServerValidate.IndexOf("<rss")) 'Chop the HTML off the Front of the Web Serverc scrape.
+            feedString = feedString.Substring(feedString.IndexOf("<rss")) 'Chop the HTML off the Front of the Web Serverc scrape.
 
             Dim xml As New XmlDocument()
             xml.XmlResolver = Nothing
             Dim indexNumber As Integer
-            xml.LoadXml(ServerValidate)
+            xml.LoadXml(feedString)
             Dim fedItems As XmlNodeList = xml.GetElementsByTagName("item")
             For Counter As Integer = 0 To (fedItems.Count - 1)
                 Dim outofServiceFlag As Boolean = False
                 Dim holderString As String = fedItems(Counter).InnerXml
-                Dim localUnDefuser As String = ""
+                Dim outageName As String = ""
                 If Not holderString.Contains("<div><b>Federal TAM:</b>") Then
                     Continue For
                 End If
@@ -521,9 +521,9 @@ Public Class msgTypeComboBox
                 Dim lastNameString As String = OwnerString.Substring(0, findOwnerStart)
                 Dim FullNameString As String = nameString + " " + lastNameString
                 FullNameString = FullNameString.Replace(" ", "_")
-                localUnDefuser = FullNameString + " | UNDEF"
-                Dim messyString As String = localUnDefuser.ToUpper
-                ' localUnDefuser equals the Title String
+                outageName = FullNameString + " | UNDEF"
+                Dim messyString As String = outageName.ToUpper
+                ' outageName equals the Title String
 
 
                 ' Stripout the Last name First > First name Last
@@ -537,38 +537,38 @@ Public Class msgTypeComboBox
                     Dim lastNameEnd = messyString.IndexOf(",") - 1
                     lastNameString = messyString.Substring(1, lastNameEnd)
                     'Join them
-                    localUnDefuser = nameString + "_" + lastNameString
+                    outageName = nameString + "_" + lastNameString
                 Else 'whatever string is there is good to go. A normal name
                     Dim removePipeIndex As Integer = messyString.IndexOf("|") - 1
-                    localUnDefuser = messyString.Substring(0, removePipeIndex)
+                    outageName = messyString.Substring(0, removePipeIndex)
                 End If
                 'Trim out spaces with underScores
-                localUnDefuser = localUnDefuser.Replace(" ", "_")
-                localUnDefuser = localUnDefuser.Replace("__", "_")
+                outageName = outageName.Replace(" ", "_")
+                outageName = outageName.Replace("__", "_")
 
                 Dim startFindIndex As Integer = holderString.IndexOf("Start Time:</b>") + 15
                 Dim endFindIndex As Integer = holderString.IndexOf("</div>", startFindIndex)
                 Dim datePullString As String = holderString.Substring(startFindIndex, endFindIndex - startFindIndex)
-                Dim temporalDates As Date = DateTime.Parse(datePullString).ToString("MM/dd/yyyy HH:mm:ss tt")
+                Dim startDate As Date = DateTime.Parse(datePullString).ToString("MM/dd/yyyy HH:mm:ss tt")
                 'Is endate current or not
-                If temporalDates > nowTime Then 'The start date is greater than now. Skip
+                If startDate > nowTime Then 'The start date is greater than now. Skip
                     Continue For
                 End If
 
                 Dim startFindIndexEN As Integer = holderString.IndexOf("End Time:</b>") + 13
                 Dim endFindIndexEN As Integer = holderString.IndexOf("</div>", startFindIndexEN)
                 Dim datePullStringEN As String = holderString.Substring(startFindIndexEN, endFindIndexEN - startFindIndexEN)
-                Dim temporalDatesEN As Date = DateTime.Parse(datePullStringEN).ToString("MM/dd/yyyy HH:mm:ss tt")
+                Dim endDate As Date = DateTime.Parse(datePullStringEN).ToString("MM/dd/yyyy HH:mm:ss tt")
                 'Exit for if outage is over.....
-                If temporalDatesEN < nowTime Then
+                If endDate < nowTime Then
                     Continue For
                 End If
                 'deal with duplicate names
-                If Not (nameArray.Contains(localUnDefuser)) Then 'check if name is in list.
-                    nameArray.Add(localUnDefuser)
+                If Not (nameArray.Contains(outageName)) Then 'check if name is in list.
+                    nameArray.Add(outageName)
                 End If
                 'mame the String
-                localUnDefuser = localUnDefuser.Replace(" ", "")
+                outageName = outageName.Replace(" ", "")
             Next
         Catch ex As Exception
             If suppressErrorsCheckBox.Checked = False Then
@@ -932,11 +932,11 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
         Try
             Dim indexStart = copiedtext.IndexOf("rbc::") + 5
             Dim indexEnd = copiedtext.IndexOf("::rbc")
-            Dim stringBuilder = copiedtext.Substring(indexStart, indexEnd - indexStart)
-            stringBuilder = Trim(stringBuilder) 'strip out blank spaces
+            Dim rbcCode = copiedtext.Substring(indexStart, indexEnd - indexStart)
+            rbcCode = Trim(rbcCode) 'strip out blank spaces
 
             'reading string and looking for | and then making the split from there.
-            copiedtext = stringBuilder 'might not be needed
+            copiedtext = rbcCode 'might not be needed
             Dim separateStrings As String()
             separateStrings = copiedtext.Split("|")
             rbcName = separateStrings(0)
