@@ -1,6 +1,4 @@
-Imports System.DateTime
 Imports System.IO
-Imports MySql.Data
 Imports MySql.Data.MySqlClient
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
@@ -113,13 +111,13 @@ Public Class msgTypeComboBox
     End Function
 
     'Change db location
-    Function dbLocate()
+    Sub dbLocate()
         Dim serverLocation As String = "server=main-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3389;SslMode=Required;convert zero datetime=True"
         If testNetworkCheckbox.Checked Then
             serverLocation = "server=test-server.example;uid=DB_USER;pwd=DB_PASSWORD;database=fed_rmse;port=3306;SslMode=Required;convert zero datetime=True"
         End If
         globalConnectionString = serverLocation
-    End Function
+    End Sub
 
     'function get OATH 2 temp key v18.2.b
     Private Shared Function getOauth2ResponseString(ByVal serviceTag) As String
@@ -232,7 +230,6 @@ Public Class msgTypeComboBox
                 Dim connection As New MySqlConnection(globalConnectionString)
                 connection.Open()
                 Dim workingName As String = rmNameTextbox.Text
-                Dim customerNumString As String = customerNumberTextbox.Text
                 Dim query As String = "SELECT * from resolutionManagers WHERE name=@name"
                 Dim sqlComm As New MySqlCommand(query, connection)
                 sqlComm.Parameters.AddWithValue("@name", workingName)
@@ -396,7 +393,7 @@ Public Class msgTypeComboBox
     'Read Daily Outage
     Public Sub readDailyOutage()
         Dim thisDay As DateTime = DateTime.Now
-        Dim thisDayName As String = DateTime.Parse(thisDay).ToString("dddd")
+        Dim thisDayName As String = thisDay.ToString("dddd")
         Try
             dbLocate()
             Dim query = "SELECT name FROM dailyOutage WHERE days LIKE CONCAT('%', @dayName, '%')"
@@ -500,7 +497,6 @@ Public Class msgTypeComboBox
 
             Dim xml As New XmlDocument()
             xml.XmlResolver = Nothing
-            Dim indexNumber As Integer
             xml.LoadXml(feedString)
             Dim fedItems As XmlNodeList = xml.GetElementsByTagName("item")
             For Counter As Integer = 0 To (fedItems.Count - 1)
@@ -567,8 +563,6 @@ Public Class msgTypeComboBox
                 If Not (nameArray.Contains(outageName)) Then 'check if name is in list.
                     nameArray.Add(outageName)
                 End If
-                'mame the String
-                outageName = outageName.Replace(" ", "")
             Next
         Catch ex As Exception
             If suppressErrorsCheckBox.Checked = False Then
@@ -594,8 +588,6 @@ Public Class msgTypeComboBox
         readFromFedCalendar()
         readDailyOutage()
 
-        Dim tempListbox As String = ""
-
         If debugCheckBox.Checked = False Then 'turn on test trigger
             nameArray.Add("TEST_DONOTUSE")
         End If
@@ -614,9 +606,7 @@ Public Class msgTypeComboBox
                     sqlComm.Parameters.AddWithValue("@inName", holdOutName)
                     Dim sqlDataReader As MySqlDataReader = sqlComm.ExecuteReader()
                     While sqlDataReader.Read
-                        Dim nameHolder As String
-                        nameHolder = sqlDataReader.GetString("outName")
-                        holdOutName = nameHolder
+                        holdOutName = sqlDataReader.GetString("outName")
                     End While
                     sqlDataReader.Close()
                     myConnect.Close()
@@ -672,7 +662,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
                 If Not outageArray.Contains(rmName) Then
 
                     Dim tempString(3) As String
-                    Dim listItem As New ListViewItem
+                    Dim listItem As ListViewItem
                     tempString(0) = rmName
                     tempString(1) = tally.ToString
                     tempString(2) = weight.ToString
@@ -704,7 +694,6 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
             Dim SQLConnection As New MySqlConnection(globalConnectionString)
             SQLConnection.Open()
             Dim command As MySqlCommand
-            Dim reader As MySqlDataReader
             command = New MySqlCommand("SELECT COUNT(id) FROM resolutionManagers WHERE lob='FED'", SQLConnection)
             Dim countFED As Integer
             countFED = command.ExecuteScalar
@@ -742,7 +731,6 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
     Private Sub importDataButton_Click(sender As Object, e As EventArgs) Handles importDataButton.Click
         'Clear All and start Fresh
         resetLevers()
-        Dim defaultEndTrait As Boolean = False
 
         Dim copiedText As String 'grab copied text
         copiedText = My.Computer.Clipboard.GetText()
@@ -808,7 +796,7 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
             Dim crmdedNameLOBString As String = ""
 
             For Each chkString As String In dedicatedAccountsArray
-                Dim chkStringMatches = System.Text.RegularExpressions.Regex.Matches(accountNameTextBox.Text, "\b" + Regex.Escape(chkString) + "\b")
+                Dim chkStringMatches = Regex.Matches(accountNameTextBox.Text, "\b" + Regex.Escape(chkString) + "\b")
                 If chkStringMatches.Count > 0 Then
                     dbLocate()
                     Try                 'Populate the DedicatedAccount Array
@@ -849,7 +837,6 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
 
             'Steal out the Customer number and replace
             Dim customerNumString As String = ""
-            Dim alternateCounter As Integer = 0
             If dumpSwitch = True Then
                 indexStart = copiedText.IndexOf("Customer=")
                 If copiedText.Contains("Product=") Then
@@ -925,7 +912,6 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
         timeDate = DateTime.Parse(timeDate).ToString("HH:mm:ss tt")
         Dim rbcErrorFlag As Boolean = False
         Dim rbcName As String = "NO_CEM"
-        Dim rbctimeStamp As String = "0000-00-00 00:00:00"
         Dim rbcAccount As String = "0000000000"
         Dim copiedtext As String = RBCTextBox.Text
         copiedtext = copiedtext.Trim
@@ -936,9 +922,8 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
             rbcCode = Trim(rbcCode) 'strip out blank spaces
 
             'reading string and looking for | and then making the split from there.
-            copiedtext = rbcCode 'might not be needed
             Dim separateStrings As String()
-            separateStrings = copiedtext.Split("|")
+            separateStrings = rbcCode.Split("|")
             rbcName = separateStrings(0)
             rbcAccount = separateStrings(1)
             rbcLastLabel.Text = "Last RBC - " + timeDate + " " + rbcName + " " + rbcAccount
@@ -953,13 +938,10 @@ ORDER BY weight DESC, tally DESC, TIME(serviceRequestDataHistorical.timeStamp) D
             dbLocate()
             Dim connection As New MySqlConnection(globalConnectionString)
             connection.Open()
-            Dim buidString As String = buidTextbox.Text
-            Dim customerNumString As String = customerNumberTextbox.Text
             'findout if name and account have entry
 
             Dim changeQuery = "DELETE FROM serviceRequestDataHistorical WHERE name=@name AND serviceRequest=@serviceRequest ORDER BY timeStamp DESC LIMIT 1"
             Dim sqlCommand As New MySqlCommand(changeQuery, connection)
-            sqlCommand = New MySqlCommand(changeQuery, connection)
             sqlCommand.Parameters.AddWithValue("@name", rbcName)
             sqlCommand.Parameters.AddWithValue("@serviceRequest", rbcAccount)
             sqlCommand.ExecuteNonQuery()
